@@ -17,7 +17,7 @@ Public Class FrmMonitorConfig
     ''' Built from the all-users application data folder. The trailing backslash lets callers append
     ''' file names directly.
     ''' </summary>
-    Private Shared pathToConfig As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\VELNEVIA Software\"
+    Friend Shared pathToConfig As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\VELNEVIA Software\"
 
     ''' <summary>
     ''' Die einzige Tabelle welche Prozesskonfigurationen enthält
