@@ -243,7 +243,7 @@ Public Class FrmMonitorConfig
         chkUseFullPath.DataBindings.Clear()
         chkClickOnceApp.DataBindings.Clear()
         chkRestartProcess.DataBindings.Add(New Binding("Checked", ServicesBindingSource, "RestartProcess"))
-        chkMailNotification.DataBindings.Add(New Binding("Checked", ServicesBindingSource, "MailNotification"))
+        chkMailNotification.DataBindings.Add(New Binding("Checked", ServicesBindingSource, "MailNotification", False, DataSourceUpdateMode.OnPropertyChanged))
         chkUseFullPath.DataBindings.Add(New Binding("Checked", ServicesBindingSource, "UseFullPath"))
         chkClickOnceApp.DataBindings.Add(New Binding("Checked", ServicesBindingSource, "IsClickOnceApp"))
         txtServiceName.DataBindings.Add(New Binding("Text", ServicesBindingSource, "ProcessName"))
