@@ -211,7 +211,7 @@ Public Class FrmMonitorConfig
         Dim chkRestartColumn As New DataGridViewCheckBoxColumn
         chkRestartColumn.DataPropertyName = "RestartProcess"
         chkRestartColumn.HeaderText = "Neustart"
-        chkRestartColumn.ReadOnly = False
+        chkRestartColumn.ReadOnly = True
         chkRestartColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCells
         dtagridServices.Columns.Add(chkRestartColumn)
 
@@ -219,7 +219,7 @@ Public Class FrmMonitorConfig
         Dim chkMailNotifyColumn As New DataGridViewCheckBoxColumn
         chkMailNotifyColumn.DataPropertyName = "MailNotification"
         chkMailNotifyColumn.HeaderText = "Mail"
-        chkMailNotifyColumn.ReadOnly = False
+        chkMailNotifyColumn.ReadOnly = True
         chkMailNotifyColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCells
         dtagridServices.Columns.Add(chkMailNotifyColumn)
 

@@ -50,9 +50,13 @@ Public Class FrmMonitorConfigTests
         box.FindForm().ValidateChildren()
     End Sub
 
+    ''' <summary>Clicks the centre of a cell, where its check box sits, through the grid's own mouse handling.</summary>
     Private Sub clickCell(ByVal form As FrmMonitorConfig, ByVal column As Integer, ByVal row As Integer)
-        Dim args As New DataGridViewCellMouseEventArgs(column, row, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-        GetType(DataGridView).GetMethod("OnCellMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.dtagridServices, {args})
+        Dim cell = form.dtagridServices.GetCellDisplayRectangle(column, row, False)
+        Dim args As New MouseEventArgs(MouseButtons.Left, 1, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0)
+        For Each handler In {"OnMouseDown", "OnMouseUp", "OnClick", "OnMouseClick"}
+            GetType(DataGridView).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.dtagridServices, {args})
+        Next
     End Sub
 
     <Fact>
@@ -152,6 +156,11 @@ Public Class FrmMonitorConfigTests
         clickCell(form, 3, 0)
         Assert.False(form.chkMailNotification.Checked)
         Assert.False(form.txtRecipientMail.Enabled)
+        clickCell(form, 2, 0)
+        clickCell(form, 3, 0)
+        form.btnSave.PerformClick()
+        Dim saved = ConfigManager.readConfig().Tables("Processes").Rows(0)
+        Assert.True(saved("RestartProcess") And saved("MailNotification"))
         form.chkClickOnceApp.Checked = True
         Assert.Equal("Web-URL zur .application Datei", form.lblProcessPath.Text)
         form.chkClickOnceApp.Checked = False
