@@ -146,6 +146,8 @@ Public Class usc_mail
             userSmtp.UseDefaultCredentials = False
             userSmtp.Credentials = New System.Net.NetworkCredential(Me.smtpConf.SmtpUser, Me.smtpConf.SmtpPassword)
         End If
+        ' The credentials go over the connection only after STARTTLS has encrypted it.
+        userSmtp.EnableSsl = True
 
         ' Configure port
         If String.IsNullOrEmpty(Me.smtpConf.SmtpPort) = False And IsNumeric(Me.smtpConf.SmtpPort) Then

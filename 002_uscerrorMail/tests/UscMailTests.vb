@@ -7,6 +7,7 @@ Public Class UscMailTests
     Private ReadOnly configPath As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()) & "/"
     Private ReadOnly host As New Form
     Private ReadOnly server As SimpleSmtpServer = SimpleSmtpServer.Start(smtpPort)
+    Private ReadOnly front As New StartTlsFront(smtpPort)
 
     Private Function showMail(ByVal mail As usc_mail) As usc_mail
         host.Controls.Clear()
@@ -21,7 +22,7 @@ Public Class UscMailTests
         Dim mail = showMail(New usc_mail(configPath))
         mail.chkSendErrorMails.CheckState = CheckState.Checked
         mail.txtSmtpHost.Text = "localhost"
-        mail.txtSmtpPort.Text = smtpPort.ToString()
+        mail.txtSmtpPort.Text = front.Port.ToString()
         mail.txtSmtpUser.Text = "monitor@localhost"
         mail.txtSmtpPassword.Text = "secret"
         mail.txtDefaultRecipient.Text = "admin@localhost"
@@ -107,6 +108,7 @@ Public Class UscMailTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        front.Dispose()
         server.Stop()
         host.Dispose()
         If Directory.Exists(configPath) Then Directory.Delete(configPath, True)
