@@ -184,8 +184,12 @@ Public Class usc_mail
         userMailMessage.Body = message
 
         ' Send message
-        userSmtp.Send(userMailMessage)
-        userSmtp.Dispose()
+        Try
+            userSmtp.Send(userMailMessage)
+        Finally
+            userSmtp.Dispose()
+            userMailMessage.Dispose()
+        End Try
 
         ' False only means the category is switched off. Missing settings and send failures
         ' surface as exceptions.
