@@ -291,11 +291,10 @@ Public Class FrmMonitorConfig
     ''' <remarks></remarks>
     Private Sub deleteCurrentRow()
         Try
-            ' Single quotes are doubled for DataTable filter syntax, so O'Neil becomes 'O''Neil'.
-            ' Appending "" turns a DBNull name into an empty string. If several rows share the
-            ' name, the first in table order is removed. If none match, datarows(0) throws and the
-            ' catch below reports it.
-            Dim datarows As DataRow() = servicesTable.Select("ProcessName = '" & Replace(dtagridServices.CurrentRow.DataBoundItem("ProcessName") & "", "'", "''") & "'")
+            ' The row behind the selected grid row is removed itself, so a row without a name or
+            ' one of several with the same name goes too. With no selected row the catch below
+            ' reports it.
+            Dim datarows As DataRow() = {dtagridServices.CurrentRow.DataBoundItem.Row}
             dtagridServices.DataSource = Nothing
             ' Rows.Remove drops the row from the table instead of marking it Deleted, so the next
             ' save writes the set without it.

@@ -175,6 +175,14 @@ Public Class FrmMonitorConfigTests
         form.btnDeleteMonitoring.PerformClick()
         form.btnSave.PerformClick()
         Assert.Equal({"notepad.exe"}, savedNames())
+
+        ' Of two rows with the same name, the selected one goes.
+        form.btnNewMonitoring.PerformClick()
+        type(form.txtServiceName, "notepad.exe")
+        type(form.txtServicePath, "/opt/notepad.exe")
+        form.btnDeleteMonitoring.PerformClick()
+        form.btnSave.PerformClick()
+        Assert.Equal("", ConfigManager.readConfig().Tables("Processes").Rows.Cast(Of DataRow).Single()("ProcessPath"))
     End Sub
 
     <Fact>
