@@ -99,11 +99,15 @@ Public Class FrmMonitorConfig
         ToolTipCtrl.SetToolTip(btnStopMonitorService, "Monitoring-Service stoppen")
         refreshThisServiceInfo()
 
-        ' Creating an event source needs administrator rights, and SourceExists may throw a
-        ' SecurityException without them.
-        If Not EventLog.SourceExists(logSource) Then
-            EventLog.CreateEventSource(logSource, "Application")
-        End If
+        ' Creating an event source needs administrator rights. Without them SourceExists or
+        ' CreateEventSource is denied, and the log is still read below.
+        Try
+            If Not EventLog.SourceExists(logSource) Then
+                EventLog.CreateEventSource(logSource, "Application")
+            End If
+        Catch ex As Security.SecurityException
+        Catch ex As UnauthorizedAccessException
+        End Try
         evtLog = New EventLog()
         evtLog.Source = logSource
         evtLog.Log = "Application"
