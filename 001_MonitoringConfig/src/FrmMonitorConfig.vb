@@ -298,11 +298,11 @@ Public Class FrmMonitorConfig
             ' The row behind the selected grid row is removed itself, so a row without a name or
             ' one of several with the same name goes too. With no selected row the catch below
             ' reports it.
-            Dim datarows As DataRow() = {dtagridServices.CurrentRow.DataBoundItem.Row}
+            Dim datarow As DataRow = dtagridServices.CurrentRow.DataBoundItem.Row
             dtagridServices.DataSource = Nothing
             ' Rows.Remove drops the row from the table instead of marking it Deleted, so the next
             ' save writes the set without it.
-            servicesTable.Rows.Remove(datarows(0))
+            servicesTable.Rows.Remove(datarow)
             dtagridServices.DataSource = ServicesBindingSource
         Catch ex As Exception
             MsgBox("Die Überwachung konnte nicht gelöscht werden: " & System.Environment.NewLine & ex.Message)
