@@ -203,14 +203,13 @@ Public Class FrmMonitorConfig
         serviceNameColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         dtagridServices.Columns.Add(serviceNameColumn)
 
-        ' Despite its variable name, this column shows TimerValue.
-        Dim pathNameColumn As New DataGridViewTextBoxColumn
-        pathNameColumn.DataPropertyName = "TimerValue"
-        pathNameColumn.HeaderText = "Min."
-        pathNameColumn.ToolTipText = "Abfrageintervall in Minuten"
-        pathNameColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCellsExceptHeader
-        pathNameColumn.MinimumWidth = 30
-        dtagridServices.Columns.Add(pathNameColumn)
+        Dim timerValueColumn As New DataGridViewTextBoxColumn
+        timerValueColumn.DataPropertyName = "TimerValue"
+        timerValueColumn.HeaderText = "Min."
+        timerValueColumn.ToolTipText = "Abfrageintervall in Minuten"
+        timerValueColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCellsExceptHeader
+        timerValueColumn.MinimumWidth = 30
+        dtagridServices.Columns.Add(timerValueColumn)
 
         Dim chkRestartColumn As New DataGridViewCheckBoxColumn
         chkRestartColumn.DataPropertyName = "RestartProcess"
