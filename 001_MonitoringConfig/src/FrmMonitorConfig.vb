@@ -366,7 +366,7 @@ Public Class FrmMonitorConfig
     ''' 3 is MailNotification, as added in generateGrid. Column 3 only flips the editor checkbox,
     ''' which writes the value back through the shared binding.
     ''' </summary>
-    Private Sub dtagridServices_Click(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dtagridServices.CellMouseClick
+    Private Sub dtagridServices_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dtagridServices.CellMouseClick
         If e.RowIndex >= 0 AndAlso e.ColumnIndex = 2 Then
             If dtagridServices.Rows(e.RowIndex).Cells(2).Value = True Then
                 dtagridServices.Rows(e.RowIndex).Cells(2).Value = False
@@ -506,7 +506,7 @@ Public Class FrmMonitorConfig
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub FrmMonitorConfig_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Click
+    Private Sub FrmMonitorConfig_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Click
         If panelSmtpConfig.Visible Then
             panelSmtpConfig.Hide()
         End If
