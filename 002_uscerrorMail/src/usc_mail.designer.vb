@@ -31,7 +31,7 @@ Partial Class usc_mail
         Me.txtSmtpPort = New System.Windows.Forms.TextBox
         Me.lblSmtpUser = New System.Windows.Forms.Label
         Me.tabSmtp = New System.Windows.Forms.TabControl
-        Me.tabSmtpx = New System.Windows.Forms.TabPage
+        Me.tabPageSmtp = New System.Windows.Forms.TabPage
         Me.lblConfigPathNotSet = New System.Windows.Forms.Label
         Me.btnSaveSmtp = New System.Windows.Forms.Button
         Me.chkSendStatusMails = New System.Windows.Forms.CheckBox
@@ -41,7 +41,7 @@ Partial Class usc_mail
         Me.txtSmtpHost = New System.Windows.Forms.TextBox
         Me.lblHost = New System.Windows.Forms.Label
         Me.tabSmtp.SuspendLayout()
-        Me.tabSmtpx.SuspendLayout()
+        Me.tabPageSmtp.SuspendLayout()
         Me.SuspendLayout()
         '
         'txtDefaultRecipient
@@ -114,38 +114,38 @@ Partial Class usc_mail
         Me.tabSmtp.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.tabSmtp.Controls.Add(Me.tabSmtpx)
+        Me.tabSmtp.Controls.Add(Me.tabPageSmtp)
         Me.tabSmtp.Location = New System.Drawing.Point(0, 3)
         Me.tabSmtp.Name = "tabSmtp"
         Me.tabSmtp.SelectedIndex = 0
         Me.tabSmtp.Size = New System.Drawing.Size(467, 188)
         Me.tabSmtp.TabIndex = 2
         '
-        'tabSmtpx
+        'tabPageSmtp
         '
-        Me.tabSmtpx.Controls.Add(Me.lblConfigPathNotSet)
-        Me.tabSmtpx.Controls.Add(Me.btnSaveSmtp)
-        Me.tabSmtpx.Controls.Add(Me.chkSendStatusMails)
-        Me.tabSmtpx.Controls.Add(Me.lblStatusMails)
-        Me.tabSmtpx.Controls.Add(Me.chkSendErrorMails)
-        Me.tabSmtpx.Controls.Add(Me.txtDefaultRecipient)
-        Me.tabSmtpx.Controls.Add(Me.btnSendTestMail)
-        Me.tabSmtpx.Controls.Add(Me.lblDefaultRecipient)
-        Me.tabSmtpx.Controls.Add(Me.txtSmtpPassword)
-        Me.tabSmtpx.Controls.Add(Me.lblSmtpPassword)
-        Me.tabSmtpx.Controls.Add(Me.txtSmtpUser)
-        Me.tabSmtpx.Controls.Add(Me.lblSmtpUser)
-        Me.tabSmtpx.Controls.Add(Me.txtSmtpPort)
-        Me.tabSmtpx.Controls.Add(Me.lblSmtpPort)
-        Me.tabSmtpx.Controls.Add(Me.txtSmtpHost)
-        Me.tabSmtpx.Controls.Add(Me.lblHost)
-        Me.tabSmtpx.Location = New System.Drawing.Point(4, 22)
-        Me.tabSmtpx.Name = "tabSmtpx"
-        Me.tabSmtpx.Padding = New System.Windows.Forms.Padding(3)
-        Me.tabSmtpx.Size = New System.Drawing.Size(459, 162)
-        Me.tabSmtpx.TabIndex = 0
-        Me.tabSmtpx.Text = "SMTP-Einstellungen"
-        Me.tabSmtpx.UseVisualStyleBackColor = True
+        Me.tabPageSmtp.Controls.Add(Me.lblConfigPathNotSet)
+        Me.tabPageSmtp.Controls.Add(Me.btnSaveSmtp)
+        Me.tabPageSmtp.Controls.Add(Me.chkSendStatusMails)
+        Me.tabPageSmtp.Controls.Add(Me.lblStatusMails)
+        Me.tabPageSmtp.Controls.Add(Me.chkSendErrorMails)
+        Me.tabPageSmtp.Controls.Add(Me.txtDefaultRecipient)
+        Me.tabPageSmtp.Controls.Add(Me.btnSendTestMail)
+        Me.tabPageSmtp.Controls.Add(Me.lblDefaultRecipient)
+        Me.tabPageSmtp.Controls.Add(Me.txtSmtpPassword)
+        Me.tabPageSmtp.Controls.Add(Me.lblSmtpPassword)
+        Me.tabPageSmtp.Controls.Add(Me.txtSmtpUser)
+        Me.tabPageSmtp.Controls.Add(Me.lblSmtpUser)
+        Me.tabPageSmtp.Controls.Add(Me.txtSmtpPort)
+        Me.tabPageSmtp.Controls.Add(Me.lblSmtpPort)
+        Me.tabPageSmtp.Controls.Add(Me.txtSmtpHost)
+        Me.tabPageSmtp.Controls.Add(Me.lblHost)
+        Me.tabPageSmtp.Location = New System.Drawing.Point(4, 22)
+        Me.tabPageSmtp.Name = "tabPageSmtp"
+        Me.tabPageSmtp.Padding = New System.Windows.Forms.Padding(3)
+        Me.tabPageSmtp.Size = New System.Drawing.Size(459, 162)
+        Me.tabPageSmtp.TabIndex = 0
+        Me.tabPageSmtp.Text = "SMTP-Einstellungen"
+        Me.tabPageSmtp.UseVisualStyleBackColor = True
         '
         'lblConfigPathNotSet
         '
@@ -227,8 +227,8 @@ Partial Class usc_mail
         Me.Name = "usc_mail"
         Me.Size = New System.Drawing.Size(467, 196)
         Me.tabSmtp.ResumeLayout(False)
-        Me.tabSmtpx.ResumeLayout(False)
-        Me.tabSmtpx.PerformLayout()
+        Me.tabPageSmtp.ResumeLayout(False)
+        Me.tabPageSmtp.PerformLayout()
         Me.ResumeLayout(False)
 
     End Sub
@@ -241,7 +241,7 @@ Partial Class usc_mail
     Friend WithEvents txtSmtpPort As System.Windows.Forms.TextBox
     Friend WithEvents lblSmtpUser As System.Windows.Forms.Label
     Friend WithEvents tabSmtp As System.Windows.Forms.TabControl
-    Friend WithEvents tabSmtpx As System.Windows.Forms.TabPage
+    Friend WithEvents tabPageSmtp As System.Windows.Forms.TabPage
     Friend WithEvents lblSmtpPort As System.Windows.Forms.Label
     Friend WithEvents txtSmtpHost As System.Windows.Forms.TextBox
     Friend WithEvents lblHost As System.Windows.Forms.Label
